@@ -39,6 +39,7 @@ Public Class Form1
         If File.Exists(tofile) Then
             If Not File.ReadAllText(tofile) = "" Then
                 Form2.ListBox1.Items.Clear()
+                monitorlist.Clear()
                 current = 0
                 Dim filetext As String = File.ReadAllText(tofile)
                 ' Each record is url,interval,options,a1,a2,a3,stop. Fields are found by position,
@@ -46,8 +47,8 @@ Public Class Form1
                 Dim splitfile() As String = filetext.Split(Chr(13))
                 Dim i As Integer = 0
                 Form2.Show()
-                ' One slot per record. current restarts at 0, so a load replaces the monitor array
-                ' and the list box rather than adding to them.
+                ' One slot per record. current restarts at 0, so a load replaces the monitor array,
+                ' the list box and the records that savelist writes rather than adding to them.
                 ReDim monitors(splitfile.Length - 1)
                 While i < splitfile.Length
                     Dim entry As String = splitfile(i)
@@ -202,7 +203,8 @@ Public Class Form1
         Dim touse As String = ""
         Dim i As Integer
         For i = 0 To Me.Controls.Count - 1
-            If Me.Controls(i).Name.Contains("Action") Then
+            ' Action4 is the stop flag, kept in stoptime, so it gives no action field.
+            If Me.Controls(i).Name.Contains("Action") And Not Me.Controls(i).Name = "Action4" Then
                 If touse = "" Then
                     touse = Me.Controls(i).Name
                 Else
@@ -211,13 +213,12 @@ Public Class Form1
             End If
         Next
         Dim breakup() As String = touse.Split(",")
-        ' Me.Controls lists the boxes in the designer's Add order, Action4 first. Reversing gives
-        ' Action1 to Action4, the order the record is read back in.
+        ' Me.Controls lists the boxes in the designer's Add order, Action3 first. Reversing gives
+        ' Action1 to Action3, the order the record is read back in.
         Array.Reverse(breakup)
         For i = 0 To breakup.Length - 1
             Dim actionbox As CheckBox = Me.Controls.Find(breakup(i), True)(0)
-            ' Each box contributes its Tag or "0". Action4's Tag is never assigned, so when it is
-            ' checked it adds an empty trailing field, which Button3 strips.
+            ' Each box contributes its Tag or "0", so the result always has three fields.
             If actionbox.Checked Then
                 If finalactions = "" Then
                     finalactions = actionbox.Tag
@@ -386,10 +387,6 @@ Public Class Form1
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim actiontext As String = getactions()
-        ' Removes the empty field that a checked Action4 leaves behind (see getactions).
-        If actiontext.EndsWith(",") Then
-            actiontext = actiontext.Remove(actiontext.Length - 1, 1)
-        End If
         Dim breakup() As String = actiontext.Split(",")
         Dim i As Integer = 0
         Dim noaction As Boolean = True
