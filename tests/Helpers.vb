@@ -123,7 +123,9 @@ Public Module UI
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
         For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Visible).ToArray()
             If TypeOf f Is Dialog1 Then
-                DirectCast(f, Dialog1).TextBox1.Text = Answers.Dequeue()
+                ' Types into the focused control, then clicks OK, which takes the focus as a mouse click does.
+                f.ActiveControl.Text = Answers.Dequeue()
+                DirectCast(f, Dialog1).OK_Button.Select()
                 DirectCast(f, Dialog1).OK_Button.PerformClick()
             ElseIf f.GetType().Name = "DialogForm" Then
                 DirectCast(Field(f, "owner"), FileDialog).FileName = Answers.Dequeue()
