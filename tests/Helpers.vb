@@ -53,6 +53,7 @@ Public Module UI
     Public Alerts As New List(Of String)
     ' What Dialog1 and the file dialogs are answered with, in turn.
     Public Answers As New Queue(Of String)
+    Private ReadOnly closed As New List(Of Form)
 
     ' Runs body on a fresh STA thread, so it gets its own default Form1, Form2 and Dialog1.
     Public Sub Run(ByVal body As Action)
@@ -60,6 +61,7 @@ Public Module UI
         Dim t As New Thread(DirectCast(Sub()
                                 Alerts.Clear()
                                 Answers.Clear()
+                                closed.Clear()
                                 ' Gives the thread its message queue, which timers need before they start.
                                 Application.DoEvents()
                                 Dim answerer As New Windows.Forms.Timer With {.Interval = 50}
@@ -131,7 +133,11 @@ Public Module UI
                 DirectCast(Field(f, "owner"), FileDialog).FileName = Answers.Dequeue()
                 f.DialogResult = DialogResult.OK
             Else
-                Alerts.Add(If(Field(f, "msgbox_text"), f.GetType().Name))
+                ' A message box under a nested one may need closing again, but counts once.
+                If Not closed.Contains(f) Then
+                    closed.Add(f)
+                    Alerts.Add(If(Field(f, "msgbox_text"), f.GetType().Name))
+                End If
                 f.Close()
             End If
         Next
