@@ -50,6 +50,17 @@ Public Class BuildTests
                    f.Action4.Checked = True
                    f.Button3.PerformClick()
                    Assert.EndsWith("| Action data: Found it,/tmp/a.wav,/tmp/b.txt | Stop the timer? 1", Listed()(0))
+                   f.TextBox1.Text = "http://127.0.0.1:1/"
+                   f.TextBox2.Text = "5"
+                   For Each answer In {"sold out", "", "/tmp/b.txt"}
+                       Answers.Enqueue(answer)
+                   Next
+                   f.CheckBox3.Checked = True
+                   f.Text3.PerformClick()
+                   f.Action1.Checked = True
+                   f.Action3.Checked = True
+                   f.Button3.PerformClick()
+                   Assert.EndsWith("| Action data: ,0,/tmp/b.txt | Stop the timer? 0", Listed()(1))
                End Sub)
     End Sub
 

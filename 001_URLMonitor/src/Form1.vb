@@ -218,15 +218,16 @@ Public Class Form1
         Array.Reverse(breakup)
         For i = 0 To breakup.Length - 1
             Dim actionbox As CheckBox = Me.Controls.Find(breakup(i), True)(0)
-            ' Each box contributes its Tag or "0", so the result always has three fields.
+            ' Each box contributes its Tag or "0", so the result always has three fields, even
+            ' when a cancelled prompt leaves a Tag empty.
             If actionbox.Checked Then
-                If finalactions = "" Then
+                If i = 0 Then
                     finalactions = actionbox.Tag
                 Else
                     finalactions = finalactions & "," & actionbox.Tag
                 End If
             Else
-                If finalactions = "" Then
+                If i = 0 Then
                     finalactions = "0"
                 Else
                     finalactions = finalactions & ",0"
