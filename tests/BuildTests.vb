@@ -1,9 +1,5 @@
 ' Form1's building of monitors and the records that Save and Load pass on.
 Public Class BuildTests
-    Private Shared Function Listed() As String()
-        Return List().ListBox1.Items.Cast(Of String).ToArray()
-    End Function
-
     <Fact>
     Public Sub ConditionsBuildOneRuleEachAndUntickingDropsItsRule()
         Dim picked = TempFile("page.txt", "x")

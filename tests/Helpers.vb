@@ -9,11 +9,11 @@ Public Class PageServer
     Implements IDisposable
     Private ReadOnly listener As New Net.HttpListener
     Private ReadOnly counts As New Concurrent.ConcurrentDictionary(Of String, Integer)
-    Public Property Body As String
+    Private ReadOnly page As String
     Public ReadOnly Url As String
 
-    Public Sub New(Optional ByVal page As String = "")
-        Body = page
+    Public Sub New(ByVal page As String)
+        Me.page = page
         Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         probe.Start()
         Url = "http://127.0.0.1:" & CType(probe.LocalEndpoint, Net.IPEndPoint).Port & "/"
@@ -28,7 +28,7 @@ Public Class PageServer
         Try
             Do
                 Dim c = listener.GetContext()
-                Dim b = Text.Encoding.UTF8.GetBytes(Body)
+                Dim b = Text.Encoding.UTF8.GetBytes(page)
                 c.Response.OutputStream.Write(b, 0, b.Length)
                 c.Response.Close()
                 counts.AddOrUpdate(c.Request.Url.AbsolutePath, 1, Function(k, v) v + 1)
@@ -94,6 +94,11 @@ Public Module UI
     ' The Monitor List of this thread's program.
     Public Function List() As Form2
         Return URL_Monitor.My.MyProject.Forms.Form2
+    End Function
+
+    ' The lines of the Monitor List.
+    Public Function Listed() As String()
+        Return List().ListBox1.Items.Cast(Of String).ToArray()
     End Function
 
     ' Builds a monitor as a user does: Contains, Text "sold out", Alert "Found it", then Next.
