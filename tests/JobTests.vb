@@ -144,8 +144,11 @@ Public Class JobTests
                    f.MinimizeToTaskbarToolStripMenuItem1.PerformClick()
                    f.MinimizeToTaskbarToolStripMenuItem.PerformClick()
                    Assert.True(f.Visible AndAlso Not List().Visible)
+                   Dim trayReleased = False
+                   AddHandler f.NotifyIcon1.Disposed, Sub() trayReleased = True
                    f.ExitToolStripMenuItem1.PerformClick()
                    Assert.True(f.IsDisposed OrElse Not f.Visible)
+                   Assert.True(trayReleased)
                End Sub)
     End Sub
 

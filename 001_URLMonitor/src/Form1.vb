@@ -543,6 +543,12 @@ Public Class Form1
         Me.Close()
     End Sub
 
+    Private Sub Form1_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Mono does not add NotifyIcon1 to components, so it is released here, whichever way the
+        ' window closes. Left to its finalizer, it hangs or crashes the exit.
+        NotifyIcon1.Dispose()
+    End Sub
+
     ''' <summary>
     ''' With no argument every slot in monitors is paused; otherwise only the given index is paused.
     ''' </summary>
