@@ -9,14 +9,19 @@ Public Class ActionTests
     Public Sub OpenFileClosesTheCopyTheLastMatchOpened()
         Dim log = TempFile("opened.log")
         Dim script = TempFile("open.sh", "#!/bin/sh" & vbLf & "echo $$ >> '" & log & "'" & vbLf & "exec sleep 60" & vbLf)
-        Process.Start("chmod", "+x " & script).WaitForExit()
+        ' A copy that has already ended is opened again on the next match.
+        Dim quick = TempFile("quick.sh", "#!/bin/sh" & vbLf & "echo $$ >> '" & log & ".quick'" & vbLf)
+        Process.Start("chmod", "+x " & script & " " & quick).WaitForExit()
         Dim pids As String() = {}
         UI.Run(Sub()
                    Using server As New PageServer("sold out")
                        Dim m As New URLMonitor.URLMonitor(server.Url, 1, "3,2,sold out", "0,0," & script, 0)
+                       Dim ended As New URLMonitor.URLMonitor(server.Url, 1, "3,2,sold out", "0,0," & quick, 0)
                        m.start()
-                       Pump(Function() File.Exists(log) AndAlso File.ReadAllLines(log).Length >= 2)
+                       ended.start()
+                       Pump(Function() File.Exists(log) AndAlso File.ReadAllLines(log).Length >= 2 AndAlso File.Exists(log & ".quick") AndAlso File.ReadAllLines(log & ".quick").Length >= 2)
                        m.pause()
+                       ended.pause()
                        Wait(0.5)
                        pids = File.ReadAllLines(log)
                    End Using
@@ -26,6 +31,7 @@ Public Class ActionTests
             Process.GetProcessById(CInt(pid)).Kill()
         Next
         Assert.True(pids.Length >= 2)
+        Assert.True(File.ReadAllLines(log & ".quick").Length >= 2)
         Assert.Equal({pids.Last()}, alive)
     End Sub
 

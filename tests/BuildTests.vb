@@ -11,8 +11,8 @@ Public Class BuildTests
                        Answers.Enqueue(answer)
                    Next
                    f.CheckBox1.Checked = True
-                   f.Text1.PerformClick()
                    f.CheckBox2.Checked = True
+                   f.Text1.PerformClick()
                    f.Text2.PerformClick()
                    f.CheckBox3.Checked = True
                    f.Text3.PerformClick()
@@ -37,7 +37,8 @@ Public Class BuildTests
                    Answers.Enqueue("sold out")
                    f.CheckBox3.Checked = True
                    f.Text3.PerformClick()
-                   For Each answer In {"Found it", "/tmp/a.wav", "/tmp/b.txt"}
+                   Dim wav = TempFile("a.wav", ""), other = TempFile("b.txt", "")
+                   For Each answer In {"Found it", wav, other}
                        Answers.Enqueue(answer)
                    Next
                    f.Action1.Checked = True
@@ -45,10 +46,10 @@ Public Class BuildTests
                    f.Action3.Checked = True
                    f.Action4.Checked = True
                    f.Button3.PerformClick()
-                   Assert.EndsWith("| Action data: Found it,/tmp/a.wav,/tmp/b.txt | Stop the timer? 1", Listed()(0))
+                   Assert.EndsWith("| Action data: Found it," & wav & "," & other & " | Stop the timer? 1", Listed()(0))
                    f.TextBox1.Text = "http://127.0.0.1:1/"
                    f.TextBox2.Text = "5"
-                   For Each answer In {"sold out", "", "/tmp/b.txt"}
+                   For Each answer In {"sold out", "", other}
                        Answers.Enqueue(answer)
                    Next
                    f.CheckBox3.Checked = True
@@ -56,7 +57,7 @@ Public Class BuildTests
                    f.Action1.Checked = True
                    f.Action3.Checked = True
                    f.Button3.PerformClick()
-                   Assert.EndsWith("| Action data: ,0,/tmp/b.txt | Stop the timer? 0", Listed()(1))
+                   Assert.EndsWith("| Action data: ,0," & other & " | Stop the timer? 0", Listed()(1))
                End Sub)
     End Sub
 

@@ -135,8 +135,11 @@ Public Module UI
                 DirectCast(f, Dialog1).OK_Button.Select()
                 DirectCast(f, Dialog1).OK_Button.PerformClick()
             ElseIf f.GetType().Name = "DialogForm" Then
-                DirectCast(Field(f, "owner"), FileDialog).FileName = Answers.Dequeue()
-                f.DialogResult = DialogResult.OK
+                ' Types the answer as the file name and presses Open or Save; Nothing presses Cancel.
+                Dim dialog = Field(f, "owner")
+                Dim answer = Answers.Dequeue()
+                If answer IsNot Nothing Then DirectCast(Field(dialog, "fileNameComboBox", GetType(FileDialog)), ComboBox).Text = answer
+                DirectCast(Field(dialog, If(answer Is Nothing, "cancelButton", "openSaveButton"), GetType(FileDialog)), Button).PerformClick()
             Else
                 ' A message box under a nested one may need closing again, but counts once.
                 If Not closed.Contains(f) Then
@@ -148,8 +151,8 @@ Public Module UI
         Next
     End Sub
 
-    Private Function Field(ByVal o As Object, ByVal name As String) As Object
-        Dim fi = o.GetType().GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+    Private Function Field(ByVal o As Object, ByVal name As String, Optional ByVal type As Type = Nothing) As Object
+        Dim fi = If(type, o.GetType()).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Return If(fi Is Nothing, Nothing, fi.GetValue(o))
     End Function
 

@@ -48,12 +48,16 @@ Public Class JobTests
                        Assert.Equal({"No URL monitors found."}, Alerts)
                        AddMonitor(f, server.Url & "a")
                        AddMonitor(f, server.Url & "b")
+                       ' A page that cannot be reached and a URL that is not valid are skipped.
+                       AddMonitor(f, "http://127.0.0.1:1/down")
+                       AddMonitor(f, "127.0.0.1:1/typo")
                        List().ListBox1.SelectedIndex = 1
                        List().Button1.PerformClick()
                        Assert.True(Pump(Function() Alerts.Contains("Found it")))
                        Assert.Equal(0, server.Hits("/a"))
                        List().Button2.PerformClick()
-                       Assert.True(Pump(Function() server.Hits("/a") > 0))
+                       Assert.True(Pump(Function() server.Hits("/a") >= 2))
+                       Assert.Equal({"No URL monitors found."}, Alerts.Distinct().Where(Function(a) a <> "Found it"))
                        f.stopmon()
                    End Using
                End Sub)
@@ -93,6 +97,8 @@ Public Class JobTests
                    AddMonitor(f, "http://127.0.0.1:1/b", True)
                    Answers.Enqueue(saved)
                    List().Button3.PerformClick()
+                   Answers.Enqueue(Nothing)
+                   List().Button3.PerformClick()
                End Sub)
         Assert.Equal({"http://127.0.0.1:1/a,1,3,2,sold out,Found it,0,0,0", "http://127.0.0.1:1/b,1,3,2,sold out,Found it,0,0,1"}, File.ReadAllLines(saved))
     End Sub
@@ -105,12 +111,20 @@ Public Class JobTests
                        Answers.Enqueue(TempFile("two.txt", server.Url & "a,1,3,2,sold out,A,0,0,0" & vbCrLf & server.Url & "b,1,3,2,sold out,B,0,0,0"))
                        List().Button4.PerformClick()
                        Assert.Equal(2, Listed().Length)
-                       Answers.Enqueue(TempFile("one.txt", server.Url & "c,1,3,2,sold out,C,0,0,1"))
+                       Dim one = TempFile("one.txt", server.Url & "c,1,3,2,sold out,C,0,0,1")
+                       Answers.Enqueue(one)
                        f.Button2.PerformClick()
                        Assert.Equal({"0 | Check: """ & server.Url & "c"" every: 1 seconds | Option data: 3,2,sold out | Action data: C,0,0 | Stop the timer? 1"}, Listed())
                        List().Button2.PerformClick()
                        Assert.True(Pump(Function() Alerts.Contains("C")))
                        Assert.Equal(0, server.Hits("/a") + server.Hits("/b"))
+                       ' Cancel loads nothing, on either window.
+                       File.WriteAllText(one, server.Url & "d,1,3,2,sold out,D,0,0,1")
+                       Answers.Enqueue(Nothing)
+                       List().Button4.PerformClick()
+                       Answers.Enqueue(Nothing)
+                       f.Button2.PerformClick()
+                       Assert.Contains(server.Url & "c", Listed()(0))
                    End Using
                End Sub)
     End Sub

@@ -325,6 +325,9 @@ Public Class Form1
             ' mode3 stays 0 if the button ended up unchecked. entry then returns "", so nothing is
             ' stored.
             If clicked.Checked Then
+                ' entry reads the condition from mode, so it names this button's box and not the
+                ' box checked last.
+                mode = conditionbox.Name
                 mode2 = clicked.Name
                 If clicked.Text.Contains("File") Then
                     mode3 = 1
@@ -467,10 +470,10 @@ Public Class Form1
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         form2show()
         Form2.OpenFileDialog1.InitialDirectory = Application.StartupPath
-        Form2.OpenFileDialog1.ShowDialog()
-        ' A cancelled dialog leaves FileName empty. File.Exists is then False and loadlist does
-        ' nothing.
-        loadlist(Form2.OpenFileDialog1.FileName)
+        ' A cancelled dialog keeps the last or preset FileName, so only OK loads a list.
+        If Form2.OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            loadlist(Form2.OpenFileDialog1.FileName)
+        End If
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -1,7 +1,9 @@
 Public Class Form2
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' SelectedIndex is -1 when nothing is selected, the same value Monitor All passes.
-        Form1.urlstart(ListBox1.SelectedIndex)
+        ' SelectedIndex is -1 when nothing is selected, and then no monitor is started.
+        If Not ListBox1.SelectedIndex = -1 Then
+            Form1.urlstart(ListBox1.SelectedIndex)
+        End If
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
@@ -9,13 +11,15 @@ Public Class Form2
     End Sub
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         SaveFileDialog1.InitialDirectory = Application.StartupPath
-        SaveFileDialog1.ShowDialog()
-        Form1.savelist(SaveFileDialog1.FileName)
+        If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Form1.savelist(SaveFileDialog1.FileName)
+        End If
     End Sub
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         OpenFileDialog1.InitialDirectory = Application.StartupPath
-        OpenFileDialog1.ShowDialog()
-        Form1.loadlist(OpenFileDialog1.FileName)
+        If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Form1.loadlist(OpenFileDialog1.FileName)
+        End If
     End Sub
     Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Sits 10 pixels right of Form1's right edge; e.g. Left 100 and Width 400 give 510.
@@ -28,7 +32,9 @@ Public Class Form2
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
-        ' Also passes -1 when nothing is selected, as Stop All does.
-        Form1.stopmon(ListBox1.SelectedIndex)
+        ' Stops nothing when nothing is selected.
+        If Not ListBox1.SelectedIndex = -1 Then
+            Form1.stopmon(ListBox1.SelectedIndex)
+        End If
     End Sub
 End Class

@@ -6,6 +6,7 @@ Public Class URLMonitor
     Private stoptime As Integer = -1
     Private procid As Integer = -1
     Private procid2 As Integer = -1
+    Private alerting As Boolean = False
 
     Public Sub New(ByVal monitorurl As String, ByVal refreshint As Integer, _
                     ByVal monitoroptions As String, _
@@ -64,7 +65,11 @@ Public Class URLMonitor
         End If
 
         If Not actions(0) = "0" And Not actions(0) = "" Then
+            ' The timer keeps ticking while the box is open, so timer1_tick skips its checks until
+            ' the box closes.
+            alerting = True
             MsgBox(actions(0))
+            alerting = False
         End If
 
         If Not actions(1) = "0" And Not actions(1) = "" Then
@@ -76,12 +81,15 @@ Public Class URLMonitor
         If Not actions(2) = "0" And Not actions(2) = "" Then
             Try
                 ' Keeps at most one launched copy. The copy started by the previous match is
-                ' killed before a new one starts.
+                ' killed, if it still runs, before a new one starts.
                 If procid2 = -1 Then
                     procid2 = openfile(actions(2), ProcessWindowStyle.Normal)
                 Else
-                    Dim proc As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessById(procid2)
-                    proc.Kill()
+                    Try
+                        Dim proc As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessById(procid2)
+                        proc.Kill()
+                    Catch ex As Exception
+                    End Try
                     procid2 = openfile(actions(2), ProcessWindowStyle.Normal)
                 End If
             Catch ex As Exception
@@ -93,7 +101,7 @@ Public Class URLMonitor
         Dim urlresult As String = ""
         Try
             ' If the text is missing, urlstartpos is -1, Substring throws and the result is
-            ' "False".
+            ' empty.
             Dim urlstartpos As Integer = fromtext.IndexOf(partialurltoget)
             Dim doublequotepos As Integer = fromtext.Substring(urlstartpos).ToString.IndexOf(Chr(34))
             Dim singlequotepos As Integer = fromtext.Substring(urlstartpos).ToString.IndexOf("'")
@@ -102,7 +110,7 @@ Public Class URLMonitor
             Dim gtpos As Integer = fromtext.Substring(urlstartpos).ToString.IndexOf(">")
 
             ' A missing delimiter is set to Length + 1 so it loses every comparison below. If all
-            ' are missing, it stays that large, Substring throws and the result is "False".
+            ' are missing, it stays that large, Substring throws and the result is empty.
             If (doublequotepos = -1) Then
                 doublequotepos = fromtext.Length + 1
             End If
@@ -137,25 +145,38 @@ Public Class URLMonitor
 
             urlresult = fromtext.Substring(urlstartpos, doublequotepos).Replace("&amp;", "&").Replace("&amp", "&")
         Catch ex As Exception
-            urlresult = "False"
+            urlresult = ""
         End Try
         Return urlresult
     End Function
 
     Private Sub timer1_tick(ByVal sender As Object, ByVal e As EventArgs)
+        If alerting Then
+            Exit Sub
+        End If
         ' The Windows Forms timer raises Tick on the UI thread, so the download blocks the UI
         ' until it completes. The body is always decoded as UTF-8.
-        Dim request As System.Net.WebRequest = System.Net.WebRequest.Create(url)
-        Dim response As System.Net.HttpWebResponse = request.GetResponse()
-        Dim dataStream As System.IO.Stream = response.GetResponseStream()
+        Dim response As System.Net.HttpWebResponse = Nothing
+        Dim dataStream As System.IO.Stream = Nothing
         Dim encode As System.Text.Encoding = System.Text.Encoding.GetEncoding("utf-8")
-        Dim reader As New System.IO.StreamReader(dataStream, encode)
+        Dim reader As System.IO.StreamReader = Nothing
 
-        Dim responseStr As String = reader.ReadToEnd()
-
-        response.Close()
-        dataStream.Close()
-        reader.Close()
+        Dim responseStr As String = ""
+        ' A URL that is not valid, an error status or a network that is down skips this check,
+        ' and the next tick tries again.
+        Try
+            Dim request As System.Net.WebRequest = System.Net.WebRequest.Create(url)
+            response = request.GetResponse()
+            dataStream = response.GetResponseStream()
+            reader = New System.IO.StreamReader(dataStream, encode)
+            responseStr = reader.ReadToEnd()
+        Catch ex As Exception
+            Exit Sub
+        Finally
+            If response IsNot Nothing Then response.Close()
+            If dataStream IsNot Nothing Then dataStream.Close()
+            If reader IsNot Nothing Then reader.Close()
+        End Try
 
         Dim multi As Integer = -1
 
