@@ -5,12 +5,18 @@ Public Class ActionTests
         Return File.Exists(stat) AndAlso Not File.ReadAllText(stat).Split(" "c)(2) = "Z"
     End Function
 
+    ' How many copies wrote their pid to log.
+    Private Shared Function Launches(ByVal log As String) As Integer
+        Return If(File.Exists(log), File.ReadAllLines(log).Length, 0)
+    End Function
+
     <Fact>
     Public Sub OpenFileClosesTheCopyTheLastMatchOpened()
         Dim log = TempFile("opened.log")
         Dim script = TempFile("open.sh", "#!/bin/sh" & vbLf & "echo $$ >> '" & log & "'" & vbLf & "exec sleep 60" & vbLf)
         ' A copy that has already ended is opened again on the next match.
-        Dim quick = TempFile("quick.sh", "#!/bin/sh" & vbLf & "echo $$ >> '" & log & ".quick'" & vbLf)
+        Dim quickLog = log & ".quick"
+        Dim quick = TempFile("quick.sh", "#!/bin/sh" & vbLf & "echo $$ >> '" & quickLog & "'" & vbLf)
         Process.Start("chmod", "+x " & script & " " & quick).WaitForExit()
         Dim pids As String() = {}
         UI.Run(Sub()
@@ -19,7 +25,7 @@ Public Class ActionTests
                        Dim ended As New URLMonitor.URLMonitor(server.Url, 1, "3,2,sold out", "0,0," & quick, 0)
                        m.start()
                        ended.start()
-                       Pump(Function() File.Exists(log) AndAlso File.ReadAllLines(log).Length >= 2 AndAlso File.Exists(log & ".quick") AndAlso File.ReadAllLines(log & ".quick").Length >= 2)
+                       Pump(Function() Launches(log) >= 2 AndAlso Launches(quickLog) >= 2)
                        m.pause()
                        ended.pause()
                        Wait(0.5)
@@ -31,7 +37,7 @@ Public Class ActionTests
             Process.GetProcessById(CInt(pid)).Kill()
         Next
         Assert.True(pids.Length >= 2)
-        Assert.True(File.ReadAllLines(log & ".quick").Length >= 2)
+        Assert.True(Launches(quickLog) >= 2)
         Assert.Equal({pids.Last()}, alive)
     End Sub
 
