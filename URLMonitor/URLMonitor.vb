@@ -103,7 +103,7 @@ Public Class URLMonitor
             ' If the text is missing, urlstartpos is -1, Substring throws and the result is
             ' empty.
             Dim urlstartpos As Integer = fromtext.IndexOf(partialurltoget)
-            Dim doublequotepos As Integer = fromtext.Substring(urlstartpos).ToString.IndexOf(Chr(34))
+            Dim doublequotepos As Integer = fromtext.Substring(urlstartpos).ToString.IndexOf(ControlChars.Quote)
             Dim singlequotepos As Integer = fromtext.Substring(urlstartpos).ToString.IndexOf("'")
             Dim spacepos As Integer = fromtext.Substring(urlstartpos).ToString.IndexOf(" ")
             Dim ltpos As Integer = fromtext.Substring(urlstartpos).ToString.IndexOf("<")
@@ -132,7 +132,7 @@ Public Class URLMonitor
             End If
 
             If (doublequotepos <> -1) AndAlso (doublequotepos < singlequotepos) AndAlso (doublequotepos < spacepos) AndAlso (doublequotepos < ltpos) AndAlso (doublequotepos < gtpos) Then
-                doublequotepos = fromtext.Substring(urlstartpos).ToString.IndexOf(Chr(34))
+                doublequotepos = fromtext.Substring(urlstartpos).ToString.IndexOf(ControlChars.Quote)
             ElseIf (singlequotepos <> -1) AndAlso (singlequotepos < doublequotepos) AndAlso (singlequotepos < spacepos) AndAlso (singlequotepos < ltpos) AndAlso (singlequotepos < gtpos) Then
                 doublequotepos = singlequotepos
             ElseIf (spacepos <> -1) AndAlso (spacepos < doublequotepos) AndAlso (spacepos < singlequotepos) AndAlso (spacepos < ltpos) AndAlso (spacepos < gtpos) Then

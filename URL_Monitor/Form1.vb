@@ -44,7 +44,7 @@ Public Class Form1
                 Dim filetext As String = File.ReadAllText(tofile)
                 ' Each record is url,interval,options,a1,a2,a3,stop. Fields are found by position,
                 ' so option text and file paths must contain no comma or "|".
-                Dim splitfile() As String = filetext.Split(Chr(13))
+                Dim splitfile() As String = filetext.Split(ControlChars.Cr)
                 Dim i As Integer = 0
                 Form2.Show()
                 ' One slot per record. current restarts at 0, so a load replaces the monitor array,
@@ -52,11 +52,11 @@ Public Class Form1
                 ReDim monitors(splitfile.Length - 1)
                 While i < splitfile.Length
                     Dim entry As String = splitfile(i)
-                    entry = entry.TrimStart(Chr(13))
+                    entry = entry.TrimStart(ControlChars.Cr)
                     ' Records are separated by CR LF. Splitting on CR leaves the LF at the start
                     ' of every record after the first.
-                    entry = entry.TrimStart(Chr(10))
-                    Dim breakup() As String = entry.Split(Chr(44))
+                    entry = entry.TrimStart(ControlChars.Lf)
+                    Dim breakup() As String = entry.Split(",")
                     Dim optiontext As String
                     Dim actiontext As String
                     Dim x As Integer
@@ -106,7 +106,7 @@ Public Class Form1
                         File.WriteAllText(tofile, monitorlist.Item(i))
                         append = 1
                     Else
-                        File.AppendAllText(tofile, Chr(13) & Chr(10) & monitorlist.Item(i))
+                        File.AppendAllText(tofile, ControlChars.CrLf & monitorlist.Item(i))
                         append = 1
                     End If
                 Else
@@ -117,7 +117,7 @@ Public Class Form1
                 If File.ReadAllText(tofile) = "" Then
                     File.WriteAllText(tofile, monitorlist.Item(i))
                 Else
-                    File.AppendAllText(tofile, Chr(13) & Chr(10) & monitorlist.Item(i))
+                    File.AppendAllText(tofile, ControlChars.CrLf & monitorlist.Item(i))
                 End If
             End If
         Next
@@ -493,7 +493,7 @@ Public Class Form1
     End Sub
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
-        MsgBox("URL Monitor v1.0 by Jordan Vale" & Chr(13) & Chr(10) & "email: jvale@mail.example")
+        MsgBox("URL Monitor v1.0 by Jordan Vale" & ControlChars.CrLf & "email: jvale@mail.example")
     End Sub
 
     Function taskbarminimize()
