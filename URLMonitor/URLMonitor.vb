@@ -86,8 +86,7 @@ Public Class URLMonitor
                     procid2 = openfile(actions(2), ProcessWindowStyle.Normal)
                 Else
                     Try
-                        Dim proc As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessById(procid2)
-                        proc.Kill()
+                        Process.GetProcessById(procid2).Kill()
                     Catch ex As Exception
                     End Try
                     procid2 = openfile(actions(2), ProcessWindowStyle.Normal)
@@ -103,11 +102,11 @@ Public Class URLMonitor
             ' If the text is missing, urlstartpos is -1, Substring throws and the result is
             ' empty.
             Dim urlstartpos As Integer = fromtext.IndexOf(partialurltoget)
-            Dim doublequotepos As Integer = fromtext.Substring(urlstartpos).ToString.IndexOf(ControlChars.Quote)
-            Dim singlequotepos As Integer = fromtext.Substring(urlstartpos).ToString.IndexOf("'")
-            Dim spacepos As Integer = fromtext.Substring(urlstartpos).ToString.IndexOf(" ")
-            Dim ltpos As Integer = fromtext.Substring(urlstartpos).ToString.IndexOf("<")
-            Dim gtpos As Integer = fromtext.Substring(urlstartpos).ToString.IndexOf(">")
+            Dim doublequotepos As Integer = fromtext.Substring(urlstartpos).IndexOf(ControlChars.Quote)
+            Dim singlequotepos As Integer = fromtext.Substring(urlstartpos).IndexOf("'")
+            Dim spacepos As Integer = fromtext.Substring(urlstartpos).IndexOf(" ")
+            Dim ltpos As Integer = fromtext.Substring(urlstartpos).IndexOf("<")
+            Dim gtpos As Integer = fromtext.Substring(urlstartpos).IndexOf(">")
 
             ' A missing delimiter is set to Length + 1 so it loses every comparison below. If all
             ' are missing, it stays that large, Substring throws and the result is empty.
@@ -132,7 +131,7 @@ Public Class URLMonitor
             End If
 
             If (doublequotepos <> -1) AndAlso (doublequotepos < singlequotepos) AndAlso (doublequotepos < spacepos) AndAlso (doublequotepos < ltpos) AndAlso (doublequotepos < gtpos) Then
-                doublequotepos = fromtext.Substring(urlstartpos).ToString.IndexOf(ControlChars.Quote)
+                doublequotepos = fromtext.Substring(urlstartpos).IndexOf(ControlChars.Quote)
             ElseIf (singlequotepos <> -1) AndAlso (singlequotepos < doublequotepos) AndAlso (singlequotepos < spacepos) AndAlso (singlequotepos < ltpos) AndAlso (singlequotepos < gtpos) Then
                 doublequotepos = singlequotepos
             ElseIf (spacepos <> -1) AndAlso (spacepos < doublequotepos) AndAlso (spacepos < singlequotepos) AndAlso (spacepos < ltpos) AndAlso (spacepos < gtpos) Then

@@ -157,7 +157,7 @@ Public Class Form1
             If mode2sel = 1 Then
                 textout = fileentry()
             ElseIf mode2sel = 2 Then
-                textout = textentry(Me.Controls.Find(mode.ToString, True)(0).Text)
+                textout = textentry(Me.Controls.Find(mode, True)(0).Text)
             End If
         End If
         Dim conditionbox As CheckBox = Me.Controls.Find("Checkbox" & mode2.Replace("File", "").Replace("Text", ""), True)(0)
@@ -185,7 +185,6 @@ Public Class Form1
     End Function
 
     Function storeoption(ByVal rb As Integer, ByVal options As String)
-        Dim splittext() As String = options.Split(",")
         If Not options = "" Then
             ' Drops the trailing repeat flag added by entry, so "3,2,hello,0" becomes "3,2,hello".
             ' An empty string, from a cancelled prompt or an unchecked condition, is ignored.
@@ -373,7 +372,6 @@ Public Class Form1
                             deleted = i
                         End If
                     Next
-                    Dim prevstr As String = finalentry
                     finalentry = ""
                     For j = 0 To breakup.Length - 1
                         If Not j = deleted Then
