@@ -5,7 +5,6 @@ Public Class URLMonitor
     Private timer1 As New System.Windows.Forms.Timer
     Private stoptime As Integer = -1
     Private procid As Integer = -1
-    Private procid2 As Integer = -1
     Private alerting As Boolean = False
 
     Public Sub New(ByVal monitorurl As String, ByVal refreshint As Integer, _
@@ -82,14 +81,14 @@ Public Class URLMonitor
             Try
                 ' Keeps at most one launched copy. The copy started by the previous match is
                 ' killed, if it still runs, before a new one starts.
-                If procid2 = -1 Then
-                    procid2 = openfile(actions(2), ProcessWindowStyle.Normal)
+                If procid = -1 Then
+                    procid = openfile(actions(2), ProcessWindowStyle.Normal)
                 Else
                     Try
-                        Process.GetProcessById(procid2).Kill()
+                        Process.GetProcessById(procid).Kill()
                     Catch ex As Exception
                     End Try
-                    procid2 = openfile(actions(2), ProcessWindowStyle.Normal)
+                    procid = openfile(actions(2), ProcessWindowStyle.Normal)
                 End If
             Catch ex As Exception
             End Try

@@ -2,7 +2,7 @@ Imports System.IO
 
 Public Class Form1
     Dim mode As String = ""
-    Dim mode2 As String = ""
+    Dim sourcename As String = ""
     Dim prevmode As String = ""
     Dim finalentry As String = ""
     Dim stoptime As Integer = 0
@@ -144,25 +144,25 @@ Public Class Form1
     End Function
 
     ''' <summary>
-    ''' Builds "N,sel,text,flag" for the condition named in mode. N is the CheckBox number, and sel
-    ''' is 1 for a file path or 2 for typed text. Returns "" when nothing was chosen or the
-    ''' condition box is no longer checked.
+    ''' Builds "N,source,text,flag" for the condition named in mode. N is the CheckBox number,
+    ''' and source is 1 for a file path or 2 for typed text. Returns "" when nothing was chosen or
+    ''' the condition box is no longer checked.
     ''' </summary>
-    Function entry(ByVal mode2sel As Integer) As String
+    Function entry(ByVal source As Integer) As String
         Dim returnstr As String = ""
         Dim textout As String = ""
         Dim modewrite As String = mode.Replace("CheckBox", "")
 
         If mode.Contains("CheckBox") Then
-            If mode2sel = 1 Then
+            If source = 1 Then
                 textout = fileentry()
-            ElseIf mode2sel = 2 Then
+            ElseIf source = 2 Then
                 textout = textentry(Me.Controls.Find(mode, True)(0).Text)
             End If
         End If
-        Dim conditionbox As CheckBox = Me.Controls.Find("Checkbox" & mode2.Replace("File", "").Replace("Text", ""), True)(0)
+        Dim conditionbox As CheckBox = Me.Controls.Find("Checkbox" & sourcename.Replace("File", "").Replace("Text", ""), True)(0)
         If Not textout = "" And conditionbox.Checked Then
-            Dim writetext As String = modewrite & "," & mode2sel & "," & textout
+            Dim writetext As String = modewrite & "," & source & "," & textout
             Dim issame As Integer = 0
             ' prevmode keeps every condition number used so far, comma-joined. The trailing flag
             ' is 1 when this number was seen before and 0 otherwise.
@@ -282,23 +282,23 @@ Public Class Form1
         For i = 0 To breakup.Length - 1
             Try
                 If TypeOf Me.Controls.Find(breakup(i), True)(0) Is CheckBox Then
-                    Dim symbol As CheckBox = Me.Controls.Find(breakup(i), True)(0)
+                    Dim box As CheckBox = Me.Controls.Find(breakup(i), True)(0)
                     ' clearmode = 1 tells the CheckedChanged handlers that this change is a reset,
                     ' so they skip rebuilding finalentry and clearing tags.
                     clearmode = 1
-                    symbol.Checked = False
-                    symbol.Tag = Nothing
+                    box.Checked = False
+                    box.Tag = Nothing
                     clearmode = 0
                 ElseIf TypeOf Me.Controls.Find(breakup(i), True)(0) Is RadioButton Then
-                    Dim symbol As RadioButton = Me.Controls.Find(breakup(i), True)(0)
+                    Dim box As RadioButton = Me.Controls.Find(breakup(i), True)(0)
                     clearmode = 1
-                    symbol.Checked = False
-                    symbol.Tag = Nothing
+                    box.Checked = False
+                    box.Tag = Nothing
                     clearmode = 0
                 ElseIf TypeOf Me.Controls.Find(breakup(i), True)(0) Is TextBox Then
-                    Dim symbol As TextBox = Me.Controls.Find(breakup(i), True)(0)
+                    Dim box As TextBox = Me.Controls.Find(breakup(i), True)(0)
                     clearmode = 1
-                    symbol.Text = ""
+                    box.Text = ""
                     clearmode = 0
                 End If
             Catch ex As Exception
@@ -320,29 +320,29 @@ Public Class Form1
                 End If
             End If
         Else
-            Dim mode3 As Integer
-            ' mode3 stays 0 if the button ended up unchecked. entry then returns "", so nothing is
+            Dim source As Integer
+            ' source stays 0 if the button ended up unchecked. entry then returns "", so nothing is
             ' stored.
             If clicked.Checked Then
                 ' entry reads the condition from mode, so it names this button's box and not the
                 ' box checked last.
                 mode = conditionbox.Name
-                mode2 = clicked.Name
+                sourcename = clicked.Name
                 If clicked.Text.Contains("File") Then
-                    mode3 = 1
+                    source = 1
                 ElseIf clicked.Text.Contains("Text") Then
-                    mode3 = 2
+                    source = 2
                 End If
             End If
-            storeoption(clicked.Name.Replace("File", "").Replace("Text", ""), entry(mode3))
+            storeoption(clicked.Name.Replace("File", "").Replace("Text", ""), entry(source))
         End If
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox3.CheckedChanged, CheckBox4.CheckedChanged, CheckBox1.CheckedChanged, CheckBox2.CheckedChanged, CheckBox5.CheckedChanged
+    Private Sub CheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox3.CheckedChanged, CheckBox4.CheckedChanged, CheckBox1.CheckedChanged, CheckBox2.CheckedChanged, CheckBox5.CheckedChanged
         If TextBox1.Text = "" Then
-            Dim checkup As CheckBox = CType(sender, CheckBox)
-            If checkup.Checked Then
-                checkup.Checked = False
+            Dim clicked As CheckBox = CType(sender, CheckBox)
+            If clicked.Checked Then
+                clicked.Checked = False
                 MsgBox("Please enter a valid URL.")
             End If
         Else
